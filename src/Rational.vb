@@ -9,7 +9,7 @@ Public Class Rational
     End Sub
 
     Public Sub Clear()
-        numerator = 1
+        numerator = 0
         denominator = 1
     End Sub
 

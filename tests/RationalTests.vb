@@ -20,10 +20,12 @@ Public Class RationalTests
     End Sub
 
     <Fact>
-    Public Sub ClearResetsToOne()
+    Public Sub ClearResetsToZero()
         Dim r As Rational = Make(-3, 2)
         r.Clear()
-        Assert.Equal("1/1", r.StringRational())
+        Assert.Equal("0/1", r.StringRational())
+        r.AddRational(r, Make(1, 2))
+        Assert.Equal("1/2", r.StringRational())
     End Sub
 
     <Fact>
