@@ -41,9 +41,7 @@ Public Class Rational
         numerator = Math.Abs(numerator)
         denominator = Math.Abs(denominator)
 
-        Dim larger As Integer
-        If (numerator > denominator) Then larger = numerator Else larger = denominator
-        i = larger
+        If (numerator > denominator) Then i = numerator Else i = denominator
         ' Counts down from the larger value, so the first i that divides both is the greatest
         ' common divisor. For example, 6/4 stops at i = 2 and gives 3/2, and 0/5 stops at 5 and
         ' gives 0/1.
